@@ -1,0 +1,28 @@
+Namespace ApSilverlight
+    
+    <Microsoft.VisualBasic.CompilerServices.DesignerGeneratedAttribute()> _
+    Partial Public Class SilverlightGraficos
+        Inherits System.Windows.Controls.UserControl
+        
+        Friend WithEvents LayoutRoot As System.Windows.Controls.Grid
+        
+        Friend WithEvents tb As System.Windows.Controls.TextBlock
+        
+        Private _contentLoaded As Boolean
+        
+        '''<summary>
+        '''InitializeComponent
+        '''</summary>
+        <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub InitializeComponent()
+            If _contentLoaded Then
+                Return
+            End If
+            _contentLoaded = true
+            System.Windows.Application.LoadComponent(Me, New System.Uri("/ApSilverlight;component/Paginas/SilverlightGraficos.xaml", System.UriKind.Relative)
+                 )
+            Me.LayoutRoot = CType(Me.FindName("LayoutRoot"),System.Windows.Controls.Grid)
+            Me.tb = CType(Me.FindName("tb"),System.Windows.Controls.TextBlock)
+        End Sub
+    End Class
+End Namespace
