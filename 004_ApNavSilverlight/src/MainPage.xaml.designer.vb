@@ -138,4 +138,33 @@ Partial Public Class MainPage
     '''Para modificarlo, mueva la declaración del campo del archivo del diseñador al archivo de código subyacente.
     '''</remarks>
     Friend WithEvents hlInicioSesion As Global.System.Windows.Controls.HyperlinkButton
+    
+    Private _contentLoaded As Boolean
+    
+    '''<summary>
+    '''InitializeComponent
+    '''</summary>
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Sub InitializeComponent()
+        If _contentLoaded Then
+            Return
+        End If
+        _contentLoaded = true
+        Global.System.Windows.Application.LoadComponent(Me, New Global.System.Uri("/ApNavSilverlight;component/MainPage.xaml", Global.System.UriKind.Relative))
+        Me.LayoutRoot = CType(Me.FindName("LayoutRoot"),Global.System.Windows.Controls.Grid)
+        Me.ContentBorder = CType(Me.FindName("ContentBorder"),Global.System.Windows.Controls.Border)
+        Me.ContentFrame = CType(Me.FindName("ContentFrame"),Global.System.Windows.Controls.Frame)
+        Me.NavigationGrid = CType(Me.FindName("NavigationGrid"),Global.System.Windows.Controls.Grid)
+        Me.BrandingBorder = CType(Me.FindName("BrandingBorder"),Global.System.Windows.Controls.Border)
+        Me.BrandingStackPanel = CType(Me.FindName("BrandingStackPanel"),Global.System.Windows.Controls.StackPanel)
+        Me.ApplicationNameTextBlock = CType(Me.FindName("ApplicationNameTextBlock"),Global.System.Windows.Controls.TextBlock)
+        Me.LinksBorder = CType(Me.FindName("LinksBorder"),Global.System.Windows.Controls.Border)
+        Me.LinksStackPanel = CType(Me.FindName("LinksStackPanel"),Global.System.Windows.Controls.StackPanel)
+        Me.Link1 = CType(Me.FindName("Link1"),Global.System.Windows.Controls.HyperlinkButton)
+        Me.Divider1 = CType(Me.FindName("Divider1"),Global.System.Windows.Shapes.Rectangle)
+        Me.Link2 = CType(Me.FindName("Link2"),Global.System.Windows.Controls.HyperlinkButton)
+        Me.tbBienvenido = CType(Me.FindName("tbBienvenido"),Global.System.Windows.Controls.TextBlock)
+        Me.tbSeparador = CType(Me.FindName("tbSeparador"),Global.System.Windows.Controls.TextBlock)
+        Me.hlInicioSesion = CType(Me.FindName("hlInicioSesion"),Global.System.Windows.Controls.HyperlinkButton)
+    End Sub
 End Class

@@ -1,0 +1,12 @@
+using System.Windows.Controls;
+
+namespace ApNavSilverlightSvcAps
+{
+    public partial class MainPage : UserControl
+    {
+        public MainPage()
+        {
+            InitializeComponent();
+        }
+    }
+}
