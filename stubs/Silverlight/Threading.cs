@@ -76,7 +76,14 @@ namespace System.Windows.Threading
         /// <summary>A call leaves the dispatcher; its completion comes back through Complete.</summary>
         internal void Begin() { Interlocked.Increment(ref pending); }
 
-        internal void Complete(Action a) { queue.Add(a); Interlocked.Decrement(ref pending); }
+        internal void Complete(Action a)
+        {
+            queue.Add(() =>
+            {
+                Interlocked.Decrement(ref pending);
+                a();
+            });
+        }
     }
 
     public class DispatcherTimer : IClock
