@@ -23,8 +23,6 @@ namespace System.Windows.Media.Animation
         public RepeatBehavior RepeatBehavior { get; set; } = new RepeatBehavior(1);
         public event EventHandler Completed;
 
-        internal string TargetName { get; set; }
-        internal string TargetProperty { get; set; }
         internal DependencyObject Target { get; set; }
 
         internal virtual TimeSpan? NaturalLength => Duration.HasTimeSpan ? Duration.TimeSpan : TimeSpan.FromSeconds(1);
@@ -47,12 +45,10 @@ namespace System.Windows.Media.Animation
     {
         public double? From { get; set; }
         public double? To { get; set; }
-        public double? By { get; set; }
     }
 
     public class ColorAnimation : Timeline
     {
-        public Color? From { get; set; }
         public Color? To { get; set; }
     }
 

@@ -53,8 +53,6 @@ namespace System.Windows
 
         internal void Start() { Startup?.Invoke(this, new StartupEventArgs()); }
 
-        internal void Stop() { Exit?.Invoke(this, EventArgs.Empty); }
-
         /// <summary>An exception that escaped a handler: the app's handler may take it, else the app stops with it.</summary>
         internal static void Report(Exception ex)
         {

@@ -62,8 +62,6 @@ namespace System.Windows.Controls
 
     public class StackPanel : Panel { }
 
-    public class Canvas : Panel { }
-
     public class Border : FrameworkElement
     {
         private UIElement child;
@@ -86,7 +84,7 @@ namespace System.Windows.Controls
     {
         public string Text { get; set; } = "";
         public bool IsReadOnly { get; set; }
-        internal override void Unfocus() { PushBindings(); base.Unfocus(); }
+        internal override void Unfocus() { PushBindings(); }
         internal override string Describe() { return " text=" + Q(Text) + base.Describe(); }
     }
 

@@ -93,7 +93,6 @@ namespace System.Windows
         }
 
         public event RoutedEventHandler GotFocus;
-        public event RoutedEventHandler LostFocus;
 
         public void AddHandler(RoutedEvent routedEvent, Delegate handler, bool handledEventsToo)
         {
@@ -112,7 +111,7 @@ namespace System.Windows
 
         internal void Focus() { GotFocus?.Invoke(this, new RoutedEventArgs()); }
 
-        internal virtual void Unfocus() { LostFocus?.Invoke(this, new RoutedEventArgs()); }
+        internal virtual void Unfocus() { }
     }
 
     public class FrameworkElement : UIElement
@@ -123,7 +122,7 @@ namespace System.Windows
 
         public string Name { get; set; }
         public ResourceDictionary Resources { get; set; } = new ResourceDictionary();
-        public DependencyObject Parent { get; internal set; }
+        internal DependencyObject Parent { get; set; }
         public event RoutedEventHandler Loaded;
 
         /// <summary>The names of the XAML loaded onto this element.</summary>

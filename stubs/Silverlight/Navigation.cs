@@ -13,9 +13,8 @@ namespace System.Windows.Navigation
 
     public class NavigationEventArgs : EventArgs
     {
-        internal NavigationEventArgs(Uri uri, object content) { Uri = uri; Content = content; }
+        internal NavigationEventArgs(Uri uri) { Uri = uri; }
         public Uri Uri { get; }
-        public object Content { get; }
     }
 
     public class NavigatingCancelEventArgs : EventArgs
@@ -80,7 +79,7 @@ namespace System.Windows.Controls
             }
             source = uri;
             Content = page;
-            var args = new NavigationEventArgs(uri, page);
+            var args = new NavigationEventArgs(uri);
             page.NavigatedTo(args);
             Navigated?.Invoke(this, args);
             RaiseLoaded(page);

@@ -17,7 +17,7 @@ namespace System.Windows.Threading
     {
         internal static Dispatcher Main { get; private set; } = new Dispatcher();
         internal static readonly TimeSpan Step = TimeSpan.FromMilliseconds(10);
-        internal static TimeSpan ReplyTimeout = TimeSpan.FromSeconds(30);
+        private static readonly TimeSpan ReplyTimeout = TimeSpan.FromSeconds(30);
 
         private readonly BlockingCollection<Action> queue = new BlockingCollection<Action>();
         private readonly List<IClock> clocks = new List<IClock>();
@@ -37,8 +37,6 @@ namespace System.Windows.Threading
                 catch (Reflection.TargetInvocationException ex) { ExceptionDispatchInfo.Capture(ex.InnerException).Throw(); }
             });
         }
-
-        public bool CheckAccess() { return true; }
 
         /// <summary>Runs input on the dispatcher: what escapes goes to Application.UnhandledException.</summary>
         internal void Run(Action a)
@@ -90,25 +88,25 @@ namespace System.Windows.Threading
     {
         private TimeSpan next;
         public TimeSpan Interval { get; set; }
-        public bool IsEnabled { get; private set; }
+        private bool running;
         public event EventHandler Tick;
 
         public void Start()
         {
             next = Dispatcher.Main.Now + Interval;
-            IsEnabled = true;
+            running = true;
             Dispatcher.Main.AddClock(this);
         }
 
         public void Stop()
         {
-            IsEnabled = false;
+            running = false;
             Dispatcher.Main.RemoveClock(this);
         }
 
         void IClock.Advance(TimeSpan now)
         {
-            if (IsEnabled && now >= next)
+            if (running && now >= next)
             {
                 next = now + Interval;
                 Tick?.Invoke(this, EventArgs.Empty);

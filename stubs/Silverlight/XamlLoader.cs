@@ -107,8 +107,7 @@ namespace System.Windows
                 {
                     if (local == "Name") Register(obj, a.Value, ctx);
                 }
-                else if (ns.Length > 0) { }
-                else if (local.Contains('.')) SetAttached(obj, local, a.Value);
+                else if (ns.Length > 0 || local.Contains('.')) { }
                 else SetAttribute(obj, local, a.Value, ctx);
             }
             foreach (var node in element.Nodes())
@@ -129,13 +128,6 @@ namespace System.Windows
         {
             ctx.Names[name] = obj;
             if (obj is FrameworkElement fe) fe.Name = name;
-        }
-
-        private static void SetAttached(object obj, string name, string value)
-        {
-            if (!(obj is Timeline timeline)) return;
-            if (name == "Storyboard.TargetName") timeline.TargetName = value;
-            if (name == "Storyboard.TargetProperty") timeline.TargetProperty = value;
         }
 
         private static void SetAttribute(object obj, string name, string value, Context ctx)
