@@ -87,8 +87,8 @@ namespace System.Windows.Threading
     public class DispatcherTimer : IClock
     {
         private TimeSpan next;
-        public TimeSpan Interval { get; set; }
         private bool running;
+        public TimeSpan Interval { get; set; }
         public event EventHandler Tick;
 
         public void Start()
