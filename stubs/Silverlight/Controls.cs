@@ -17,6 +17,11 @@ namespace System.Windows.Controls
         public SelectionChangedEventArgs(IList removedItems, IList addedItems) { RemovedItems = removedItems; AddedItems = addedItems; }
         public IList AddedItems { get; }
         public IList RemovedItems { get; }
+
+        internal static SelectionChangedEventArgs Between(object removed, object added)
+        {
+            return new SelectionChangedEventArgs(removed == null ? new object[0] : new[] { removed }, added == null ? new object[0] : new[] { added });
+        }
     }
 
     public class UIElementCollection : Collection<UIElement>
@@ -154,9 +159,9 @@ namespace System.Windows.Controls
             set
             {
                 if (value == selectedIndex) return;
-                var removed = SelectedItem == null ? new object[0] : new[] { SelectedItem };
+                var old = SelectedItem;
                 selectedIndex = value;
-                SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(removed, new[] { SelectedItem }));
+                SelectionChanged?.Invoke(this, SelectionChangedEventArgs.Between(old, SelectedItem));
             }
         }
 
@@ -192,7 +197,7 @@ namespace System.Windows.Controls
             {
                 var old = selectedDate;
                 selectedDate = value;
-                SelectedDatesChanged?.Invoke(this, new SelectionChangedEventArgs(old == null ? new object[0] : new object[] { old }, value == null ? new object[0] : new object[] { value }));
+                SelectedDatesChanged?.Invoke(this, SelectionChangedEventArgs.Between(old, value));
             }
         }
 
@@ -211,7 +216,7 @@ namespace System.Windows.Controls
             {
                 var old = selectedDate;
                 selectedDate = value;
-                SelectedDateChanged?.Invoke(this, new SelectionChangedEventArgs(old == null ? new object[0] : new object[] { old }, value == null ? new object[0] : new object[] { value }));
+                SelectedDateChanged?.Invoke(this, SelectionChangedEventArgs.Between(old, value));
             }
         }
 
