@@ -30,7 +30,7 @@ namespace System.Windows
         {
             var (assembly, path) = Locate(uri);
             var names = new Dictionary<string, object>();
-            Populate(component, Read(assembly, path, uri).Root, new Context { Component = component, Assembly = assembly, Names = names });
+            Populate(component, Read(assembly, path).Root, new Context { Component = component, Assembly = assembly, Names = names });
             if (component is FrameworkElement fe) fe.NameScope = names;
         }
 
@@ -41,7 +41,7 @@ namespace System.Windows
             if (!s.StartsWith("/") && !s.Contains(";component/"))
                 throw new ArgumentException("Navigation is only supported to relative URIs that begin with '/' or contain ';component/'.", nameof(uri));
             var (assembly, path) = Locate(uri);
-            var name = (string)Read(assembly, path, uri).Root.Attribute(XName.Get("Class", XamlNs));
+            var name = (string)Read(assembly, path).Root.Attribute(XName.Get("Class", XamlNs));
             var type = assembly.GetType(name) ?? assembly.GetTypes().First(t => t.FullName.EndsWith("." + name));
             try { return Activator.CreateInstance(type, true); }
             catch (TargetInvocationException ex) { ExceptionDispatchInfo.Capture(ex.InnerException).Throw(); throw; }
@@ -64,7 +64,7 @@ namespace System.Windows
             return (Assembly.Load(s.Substring(0, marker).TrimStart('/')), s.Substring(marker + ";component/".Length));
         }
 
-        private static XDocument Read(Assembly assembly, string path, Uri uri)
+        private static XDocument Read(Assembly assembly, string path)
         {
             using var stream = ReadResource(new Uri("/" + assembly.GetName().Name + ";component/" + path, UriKind.Relative));
             return XDocument.Load(stream);
