@@ -27,8 +27,14 @@ namespace ApNavSilverlightSvcAps.Views
 
         private void svcUsersRoles_UsersCompleted(object sender, UsersCompletedEventArgs e)
         {
-            // Runs when the asynchronous call finishes; the result is copied into a new list
-            // before binding.
+            // Runs when the asynchronous call finishes; a failed call shows its message in the
+            // header and leaves the list empty, else the result is copied into a new list before
+            // binding.
+            if (e.Error != null)
+            {
+                HeaderText.Text = e.Error.Message;
+                return;
+            }
             var list = new List<string>(e.Result.ToList());
             lstUsers.ItemsSource = list;
         }

@@ -1,6 +1,5 @@
 using System.IO;
 using System.Linq;
-using System.Net.Http;
 using Navegador;
 using SitioWeb;
 using Xunit;
@@ -30,12 +29,14 @@ namespace ApNavSilverlightSvcAps.Tests
         }
 
         [Fact]
-        public void UnreachableSiteStopsTheAppWithTheCallsError()
+        public void UnreachableSiteShowsTheCallsErrorAndNoUsers()
         {
             string address;
             using (var site = new Sitio()) address = site.Address.AbsoluteUri;
-            var ex = Assert.ThrowsAny<System.Exception>(() => new Sesion("ApNavSilverlightSvcAps", null, address));
-            Assert.IsType<HttpRequestException>(ex.InnerException);
+            using var s = new Sesion("ApNavSilverlightSvcAps", null, address);
+            var screen = s.Screen();
+            Assert.Contains("TextBlock HeaderText text=\"Connection refused", screen);
+            Assert.Contains("ListBox lstUsers items=[]", screen);
         }
 
         [Fact]
