@@ -20,7 +20,7 @@ Partial Public Class App
         'Si la aplicación se está ejecutando fuera del depurador, se notifican los detalles de la excepción en una ventana de error.
         If Not System.Diagnostics.Debugger.IsAttached Then
             e.Handled = True
-            ' The window shows the exception itself, so service failures also end up here.
+            ' The window shows the exception itself: its message and stack trace.
             Dim errorWindow As ChildWindow = New ErrorWindow(e.ExceptionObject)
             errorWindow.Show()
         End If

@@ -83,7 +83,10 @@ Public Partial Class MainPage
     End Sub
 
     Private Sub svc_AuthenticateCompleted(ByVal sender As Object, ByVal e As RefServicioLogin.AuthenticateCompletedEventArgs)
-        If e.Result Then
+        If e.Error IsNot Nothing Then
+            Dim errorWindow As ChildWindow = New ErrorWindow("Error:", e.Error.Message)
+            errorWindow.Show()
+        ElseIf e.Result Then
             Me.tbSeparador.Visibility = System.Windows.Visibility.Visible
             ' The name is read from the dialog when the reply arrives, so the text box must still
             ' hold it.

@@ -1,3 +1,4 @@
+Imports System.Windows
 Imports System.Windows.Controls
 Imports Navegador
 Imports Xunit
@@ -63,6 +64,16 @@ Public Class ApNavSilverlightTests
     End Sub
 
     <Fact>
+    Public Sub SignInFailedCallShowsItsError()
+        Using s As New Sesion("ApNavSilverlight")
+            s.Site.Dispose()
+            Dim pantalla = IniciarSesion(s, "ana", "ana2010")
+            Assert.Contains("ErrorTextBox text=""Error:" & vbLf & vbLf & "Connection refused", pantalla)
+            Assert.Contains("hlInicioSesion content=""Iniciar sesión""", pantalla)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SignOutResetsTheBarAndShowsAFailedCall()
         Using s As New Sesion("ApNavSilverlight")
             IniciarSesion(s, "ana", "ana2010")
@@ -79,10 +90,11 @@ Public Class ApNavSilverlightTests
     <Fact>
     Public Sub UnhandledErrorShowsErrorWindowAndTheAppGoesOn()
         Using s As New Sesion("ApNavSilverlight")
-            s.Site.Dispose()
-            Dim pantalla = IniciarSesion(s, "ana", "ana2010")
-            Assert.Contains("ErrorTextBox text=""An exception occurred during the operation", pantalla)
-            Assert.Contains("at ApNavSilverlight.RefServicioLogin.AuthenticateCompletedEventArgs.get_Result()", pantalla)
+            Deployment.Current.Dispatcher.BeginInvoke(New Action(Sub() Throw New InvalidOperationException("Fallo sin manejar")))
+            Dim pantalla = s.Run("wait 0.01")
+            Assert.Contains("ErrorTextBox text=""Fallo sin manejar", pantalla)
+            Assert.Contains("at ApNavSilverlight.Tests.ApNavSilverlightTests", pantalla)
+            s.Run("click OKButton")
             Assert.Contains("Frame ContentFrame source=/About.xaml", s.Run("click Link2"))
         End Using
     End Sub
