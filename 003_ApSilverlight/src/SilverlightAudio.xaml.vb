@@ -19,10 +19,12 @@ Public Partial Class SilverlightAudio
     End Sub
 
     ''' <summary>
-    ''' Runs every 0.1 s while playing. A time of 00:00:12.3400000 is shown as 00:00:12.34.
+    ''' Runs every 0.1 s while playing. A time of 00:00:12.3400000 is shown as 00:00:12.34; a whole
+    ''' second such as 00:00:10 has no fraction and is shown as it is.
     ''' </summary>
     Private Sub Temporizador_Tick(sender As Object, e As EventArgs)
-        Me.tbkEstado.Text = Me.meReproductor.Position.ToString().TrimEnd("0"c)
+        Dim posicion As String = Me.meReproductor.Position.ToString()
+        Me.tbkEstado.Text = If(posicion.Contains("."), posicion.TrimEnd("0"c), posicion)
         Me.sliderPosicion.Value = Me.meReproductor.Position.TotalSeconds
     End Sub
 

@@ -23,8 +23,10 @@ namespace ApSilverlight.Paginas
         }
         private void Temporizador_Tick(object sender, EventArgs e)
         {
-            // Strips trailing zeros from the fraction: "00:00:03.2500000" becomes "00:00:03.25".
-            tbkEstado.Text = meReproductor.Position.ToString().TrimEnd(new Char[] { '0' });
+            // Strips trailing zeros from the fraction: "00:00:03.2500000" becomes "00:00:03.25";
+            // a whole second such as "00:00:10" has no fraction and stays as it is.
+            string posicion = meReproductor.Position.ToString();
+            tbkEstado.Text = posicion.Contains(".") ? posicion.TrimEnd(new Char[] { '0' }) : posicion;
             sliderPosicion.Value = meReproductor.Position.TotalSeconds;
         }
 
