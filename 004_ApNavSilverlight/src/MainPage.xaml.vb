@@ -31,7 +31,7 @@ Public Partial Class MainPage
     End Sub
 #End Region
 
-#Region "Manejefurula del navegador"
+#Region "Manejadores del navegador"
     Private Sub ContentFrame_Navigated(ByVal sender As Object, ByVal e As NavigationEventArgs) Handles ContentFrame.Navigated
         ' If the navigated uri is the current uri, highlight it.
         ' Otherwise, don't highlight any buttons.
