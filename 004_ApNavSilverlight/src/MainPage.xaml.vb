@@ -22,8 +22,7 @@ Public Partial Class MainPage
 
         ' The relative path is resolved against the package's own URI, so a package at
         ' /ClientBin/App.xap reaches /Login.svc.
-        Dim s As New Uri(Application.Current.Host.Source, "../Login.svc")
-        Me.svc = New RefServicioLogin.LoginClient("CustomBinding_Login", s.AbsoluteUri)
+        Me.svc = New RefServicioLogin.LoginClient("CustomBinding_Login", New Uri(Application.Current.Host.Source, "../Login.svc").AbsoluteUri)
         ' Service replies arrive through these completion events, not as return values of the
         ' calls.
         AddHandler Me.svc.AuthenticateCompleted, AddressOf Me.svc_AuthenticateCompleted
@@ -90,7 +89,7 @@ Public Partial Class MainPage
             Me.tbSeparador.Visibility = System.Windows.Visibility.Visible
             ' The name is read from the dialog when the reply arrives, so the text box must still
             ' hold it.
-            Me.tbBienvenido.Text = "Bienvenido, " + Convert.ToString(Me.formLogin.txtUsuario.Text)
+            Me.tbBienvenido.Text = "Bienvenido, " + Me.formLogin.txtUsuario.Text
             Me.hlInicioSesion.Content = "Cerrar sesión"
         Else
             Dim errorWindow As ChildWindow = New ErrorWindow("Error:", "Las credenciales no son correctas")
@@ -100,8 +99,7 @@ Public Partial Class MainPage
 
     Private Sub svc_SignOutCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         If e.Error IsNot Nothing Then
-            Dim errorText As String = e.Error.Message
-            Dim errorWindow As ChildWindow = New ErrorWindow("Error:", errorText)
+            Dim errorWindow As ChildWindow = New ErrorWindow("Error:", e.Error.Message)
             errorWindow.Show()
         End If
     End Sub
