@@ -50,10 +50,9 @@ Public Partial Class SilverlightAudio
     End Sub
 
     Private Sub meReproductor_MediaEnded(sender As Object, e As RoutedEventArgs)
-        Dim bMasRepet As Boolean? = Me.chbRepetir.IsChecked
         ' IsChecked is nullable. A Nothing value makes the comparison not True, so playback only
         ' loops when the box is checked.
-        If bMasRepet = True Then
+        If Me.chbRepetir.IsChecked = True Then
             Me.meReproductor.Position = TimeSpan.Zero
             Me.meReproductor.Play()
         Else

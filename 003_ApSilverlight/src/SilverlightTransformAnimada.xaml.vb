@@ -19,7 +19,7 @@ Public Class SilverlightTransformAnimada
         ' Selecciono animación sólo si está parada
         If Me.sbRotacionHexagono.GetCurrentState() = ClockState.Stopped Then
             ' Selecciono bloque
-            Storyboard.SetTarget(Me.sbRotacionHexagono, CType(Me.Hexagono.RenderTransform, DependencyObject))
+            Storyboard.SetTarget(Me.sbRotacionHexagono, Me.Hexagono.RenderTransform)
             ' La empiezo
             sbRotacionHexagono.Begin()
         End If
@@ -42,7 +42,7 @@ Public Class SilverlightTransformAnimada
         ' Lanzo la animación de parada sólo si no está ya en marcha
         If sbPararRotHexagono.GetCurrentState() = ClockState.Stopped Then
             ' Selecciono bloque
-            Storyboard.SetTarget(sbPararRotHexagono, CType(Hexagono.RenderTransform, DependencyObject))
+            Storyboard.SetTarget(sbPararRotHexagono, Hexagono.RenderTransform)
             ' La empiezo
             sbPararRotHexagono.Begin()
         End If
