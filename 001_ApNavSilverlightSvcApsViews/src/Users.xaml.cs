@@ -1,5 +1,4 @@
 using System;
-using System.Collections.Generic;
 using System.Linq;
 using System.Windows;
 using System.Windows.Controls;
@@ -35,8 +34,7 @@ namespace ApNavSilverlightSvcAps.Views
                 HeaderText.Text = e.Error.Message;
                 return;
             }
-            var list = new List<string>(e.Result.ToList());
-            lstUsers.ItemsSource = list;
+            lstUsers.ItemsSource = e.Result.ToList();
         }
     }
 }
