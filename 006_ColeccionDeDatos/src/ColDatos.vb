@@ -52,16 +52,16 @@ Public Class ColDatos
     ''' <remarks></remarks>
     Private Function ObtenerTelefonos() As Telefonos
         m_colTelefonos = New Telefonos
-        Dim i As Integer = 636
+        Dim Prefijo As Integer = 636
         For Counter As Integer = 1 To 29
             Dim Nom As String = "Persona " & String.Format("{0:D3}", Counter)
             Dim Dir As String = "Dirección " & String.Format("{0:D3}", Counter)
             ' The prefix changes only after the number is built, so contacts 1-10 get 636, 11-20
             ' get 646 and 21-29 get 656; contact 11 is 646333011.
-            Dim Tel As String = i & "333" & String.Format("{0:D3}", Counter)
+            Dim Tel As String = Prefijo & "333" & String.Format("{0:D3}", Counter)
             Dim Obs As String = "Observación" & String.Format("{0:D3}", Counter)
             If Counter Mod 10 = 0 Then
-                i = i + 10
+                Prefijo = Prefijo + 10
             End If
             m_colTelefonos.Add(New Telefono(Counter, Nom, Dir, Tel, Obs))
         Next
