@@ -23,10 +23,10 @@ namespace ApSilverlightTfnos.Recursos
                 byte[] bStream = (byte[])value;
                 // The 4-byte buffers match BitConverter's Int32 size and byte order, so the header
                 // reads back as written by ConvertBack.
-                byte[] bAncho = BitConverter.GetBytes((int)0);
-                byte[] bAlto = BitConverter.GetBytes((int)0);
-                Array.Copy((Array)bStream, 0, (Array)bAncho, 0, 4);
-                Array.Copy((Array)bStream, 4, (Array)bAlto, 0, 4);
+                byte[] bAncho = BitConverter.GetBytes(0);
+                byte[] bAlto = BitConverter.GetBytes(0);
+                Array.Copy(bStream, 0, bAncho, 0, 4);
+                Array.Copy(bStream, 4, bAlto, 0, 4);
                 int iAncho = BitConverter.ToInt32(bAncho, 0);
                 int iAlto = BitConverter.ToInt32(bAlto, 0);
 
@@ -34,7 +34,7 @@ namespace ApSilverlightTfnos.Recursos
                 // Pixel data is everything after the 8-byte header; an input shorter than 8 bytes
                 // fails here.
                 byte[] bStreamOut = new byte[bStream.Length - 8];
-                Array.Copy((Array)bStream, 8, (Array)bStreamOut, 0, bStream.Length - 8);
+                Array.Copy(bStream, 8, bStreamOut, 0, bStream.Length - 8);
                 // The bitmap must be created at the stored size before FromByteArray fills its
                 // pixels.
                 WriteableBitmap wb = new WriteableBitmap(iAncho, iAlto);
@@ -56,10 +56,10 @@ namespace ApSilverlightTfnos.Recursos
                 byte[] bStreamOut = wb.ToByteArray();
                 // Example: a 2x3 bitmap yields 8 header bytes plus its pixel bytes.
                 byte[] bStream = new byte[bStreamOut.Length + 8];
-                byte[] bAncho = BitConverter.GetBytes((Int32)wb.PixelWidth);
-                byte[] bAlto = BitConverter.GetBytes((Int32)wb.PixelHeight);
-                Array.Copy((Array)bAncho, 0, (Array)bStream, 0, 4);
-                Array.Copy((Array)bAlto, 0, (Array)bStream, 4, 4);
+                byte[] bAncho = BitConverter.GetBytes(wb.PixelWidth);
+                byte[] bAlto = BitConverter.GetBytes(wb.PixelHeight);
+                Array.Copy(bAncho, 0, bStream, 0, 4);
+                Array.Copy(bAlto, 0, bStream, 4, 4);
                 bStreamOut.CopyTo(bStream, 8);
 
                 return bStream;
