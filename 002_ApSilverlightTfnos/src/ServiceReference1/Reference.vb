@@ -40,12 +40,12 @@ Namespace ApSilverlightTfnos.ServiceReference1
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As telefono
+        Public ReadOnly Property Result() As Telefono
             Get
                 ' Same check as the list result, so a failed lookup throws instead of returning a
                 ' record.
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),telefono)
+                Return CType(Me.results(0),Telefono)
             End Get
         End Property
     End Class
