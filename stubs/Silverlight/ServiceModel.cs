@@ -25,7 +25,7 @@ namespace System.ServiceModel
         void EndClose(IAsyncResult result);
     }
 
-    public interface IClientChannel : ICommunicationObject
+    public interface IClientChannel
     {
         T GetProperty<T>() where T : class;
     }
@@ -129,11 +129,6 @@ namespace System.ServiceModel
                 var returns = typeof(T).GetMethod("End" + methodName).ReturnType;
                 return returns == typeof(void) ? null : JsonSerializer.Deserialize(body, returns);
             }
-
-            IAsyncResult ICommunicationObject.BeginOpen(AsyncCallback callback, object state) { return Done(callback, state); }
-            void ICommunicationObject.EndOpen(IAsyncResult result) { }
-            IAsyncResult ICommunicationObject.BeginClose(AsyncCallback callback, object state) { return Done(callback, state); }
-            void ICommunicationObject.EndClose(IAsyncResult result) { }
         }
     }
 }
